@@ -1,0 +1,407 @@
+Imports System.Runtime.InteropServices
+Imports System.Threading
+Imports System.ComponentModel
+Imports System.Runtime
+Imports System.IO
+Public Class Form1
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim OfD As New OpenFileDialog()
+        OfD.InitialDirectory = Application.StartupPath
+        OfD.Filter = "IMG Fie|*.img"
+        OfD.Multiselect = False
+        OfD.RestoreDirectory = True
+        If OfD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtImgFile.Text = OfD.FileName
+            Label3.Text = "Name: " & System.IO.Path.GetFileName(OfD.FileName) & " (" & GetFileSize(OfD.FileName) & ")"
+            Dim intFileLength As ULong
+            Dim epath As String = Application.StartupPath & "\size_input.txt"
+            Dim FILEs As System.IO.StreamWriter
+            intFileLength = My.Computer.FileSystem.GetFileInfo(txtImgFile.Text).Length
+            FILEs = New System.IO.StreamWriter(epath)
+            FILEs.Write(intFileLength)
+            FILEs.Close()
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs sdat2img only when the tool, the .dat file and the transfer list all exist. Otherwise
+    ''' the message box or the text box marker shows which input is missing.
+    ''' </summary>
+    Private Sub bntStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntStart.Click
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\sdat2img.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\sdat2img.exe" & Chr(34), "Erro")
+        ElseIf Not System.IO.File.Exists(txtSystem.Text) Then
+            ' The marker is not a real path, so the next click fails this same check until a file
+            ' is picked.
+            txtSystem.Text = "Not file"
+        ElseIf Not System.IO.File.Exists(txtTransfer.Text) Then
+            txtTransfer.Text = "Not file"
+        Else
+            ' Ends any earlier copy of the tool that is still running before a new run starts.
+            KillApp("sdat2img")
+            BackgroundWorker1.RunWorkerAsync()
+        End If
+    End Sub
+    ''' <summary>
+    ''' Blocks the caller until the process exits. A start failure is shown in a message box and not
+    ''' rethrown.
+    ''' </summary>
+    Public Sub ShellandWait(ByVal ProcessPath As String)
+        Try
+            Dim oProcess As New Process
+            oProcess.StartInfo.FileName = ProcessPath
+            oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            oProcess.Start()
+            oProcess.WaitForExit()
+            oProcess.Close()
+        Catch
+            MessageBox.Show("Could not start process " & ProcessPath, "Error")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Returns an empty string when the file info cannot be read. The text follows the current
+    ''' culture's date format.
+    ''' </summary>
+    Public Function GetFileDate(ByVal TheFile As String) As String
+        'gets the last modified date of a file 
+        Try
+            Dim FI As New System.IO.FileInfo(TheFile)
+            Return CStr(FI.LastWriteTime)
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+    ''' <summary>
+    ''' For example, 1536 bytes gives "1.50 KB" and 1610612736 bytes gives "1.50 GB".
+    ''' </summary>
+    Public Function GetFileSize(ByVal TheFile As String) As String
+        'returns the size of a file as text in bytes, KB, MB, GB or TB
+        If TheFile.Length = 0 Then Return ""
+        If Not System.IO.File.Exists(TheFile) Then Return ""
+
+
+        Dim nSize As ULong = My.Computer.FileSystem.GetFileInfo(TheFile).Length
+        Dim dSize As Double
+        Dim sReturn As String
+        Dim sNote As String = ""
+        Try
+            ' The bounds are powers of 1024 and join without gaps, so every ULong falls into one
+            ' band.
+            Select Case nSize
+                Case 1024 ^ 4 To ULong.MaxValue
+                    dSize = nSize / (1024 ^ 4)
+                    sReturn = FormatNumber(dSize, 2) & " TB"
+                Case 1024 ^ 3 To 1024 ^ 4 - 1
+                    dSize = nSize / (1024 ^ 3)
+                    sReturn = FormatNumber(dSize, 2) & " GB"
+                Case 1024 ^ 2 To 1024 ^ 3 - 1
+                    dSize = nSize / (1024 ^ 2)
+                    sReturn = FormatNumber(dSize, 2) & " MB"
+                Case 1024 To 1024 ^ 2 - 1
+                    dSize = nSize / (1024)
+                    sReturn = FormatNumber(dSize, 2) & " KB"
+                Case 0 To 1023
+                    dSize = nSize
+                    sReturn = FormatNumber(dSize, 2) & " bytes"
+                Case Else
+                    sReturn = ""
+            End Select
+        Catch
+            sReturn = ""
+        End Try
+
+        Return sReturn
+    End Function
+    Sub KillApp(ByVal name As String)
+        Dim ps() As Process = Process.GetProcessesByName(name)
+        For Each p As Process In ps
+            p.Kill()
+        Next
+
+    End Sub
+    ''' <summary>
+    ''' Argument order is transfer list, then .dat, then output name. The relative "system.img"
+    ''' lands in the current working directory.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Dim oProcess As New Process
+        oProcess.StartInfo.FileName = Application.StartupPath & "\tool\sdat2img.exe"
+        oProcess.StartInfo.Arguments = Chr(34) & txtTransfer.Text & Chr(34) & " " & Chr(34) & txtSystem.Text & Chr(34) & " " & Chr(34) & "system.img" & Chr(34)
+        ' CreateNoWindow only has an effect when UseShellExecute is False, so both are set
+        ' together. The CMD box is checked by default, so the console shows unless it is cleared.
+        If cbShowDos.Checked = False Then
+            oProcess.StartInfo.CreateNoWindow = True
+            oProcess.StartInfo.UseShellExecute = False
+        End If
+        oProcess.Start()
+        oProcess.WaitForExit()
+        oProcess.Close()
+    End Sub
+
+    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+
+    End Sub
+
+    Private Sub bntExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Start2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start2.Click
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\Imgextractor.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\Imgextractor.exe" & Chr(34), "Erro")
+        ElseIf Not System.IO.File.Exists(txtImgFile.Text) Then
+            txtImgFile.Text = "Not file"
+        Else
+            KillApp("Imgextractor")
+            BackgroundWorker2.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Extracts into a folder named "system". That folder is what the Make System.img tab is meant
+    ''' to be pointed at.
+    ''' </summary>
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        Dim oProcess As New Process
+        oProcess.StartInfo.FileName = Application.StartupPath & "\tool\Imgextractor.exe"
+        oProcess.StartInfo.Arguments = Chr(34) & txtImgFile.Text & Chr(34) & " system -i"
+        If cbShowDos.Checked = False Then
+            oProcess.StartInfo.CreateNoWindow = True
+            oProcess.StartInfo.UseShellExecute = False
+        End If
+        oProcess.Start()
+        oProcess.WaitForExit()
+        oProcess.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes size_input.txt after extraction. The build step reads this file as the image size.
+    ''' </summary>
+    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        Dim intFileLength As ULong
+        Dim epath As String = Application.StartupPath & "\size_input.txt"
+        Dim FILEs As System.IO.StreamWriter
+        intFileLength = My.Computer.FileSystem.GetFileInfo(txtImgFile.Text).Length
+        FILEs = New System.IO.StreamWriter(epath)
+        FILEs.Write(intFileLength)
+        FILEs.Close()
+    End Sub
+
+    Private Sub Start3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start3.Click
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\make_ext4fs.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\make_ext4fs.exe" & Chr(34), "Erro")
+        ElseIf Not System.IO.Directory.Exists(txtSys.Text) Then
+            txtSys.Text = "Not Folder"
+        Else
+            KillApp("make_ext4fs")
+            BackgroundWorker3.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' size_input.txt must exist and hold only a number. It is written when an image is picked or
+    ''' extracted, so one of those steps has to come first.
+    ''' </summary>
+    Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
+        Dim epath As String = Application.StartupPath & "\size_input.txt"
+        Dim FILEs As System.IO.StreamReader
+        Dim encryptors As String
+        FILEs = New System.IO.StreamReader(epath)
+        encryptors = FILEs.ReadToEnd
+        ' The file holds the byte count written by StreamWriter.Write, for example "1610612736".
+        ' That count is passed to -l as the image length.
+        Dim imgSize As Double = CDbl(encryptors)
+        FILEs.Close()
+
+        Dim Processnetwork As New Process
+        Processnetwork.StartInfo.FileName = Application.StartupPath & "\tool\make_ext4fs.exe"
+        ' -S takes file_contexts from the application folder, not the tool folder. The output
+        ' "new_system.img" is relative to the working directory.
+        Processnetwork.StartInfo.Arguments = " -T 0 -S " & Chr(34) & Application.StartupPath & "\file_contexts" & Chr(34) & " -l " & imgSize & " -a system" & " " & Chr(34) & "new_system.img" & Chr(34) & _
+            " " & Chr(34) & txtSys.Text & Chr(34)
+        If cbShowDos.Checked = False Then
+            Processnetwork.StartInfo.CreateNoWindow = True
+            Processnetwork.StartInfo.UseShellExecute = False
+        End If
+        Processnetwork.Start()
+        Processnetwork.WaitForExit()
+        Processnetwork.Close()
+    End Sub
+
+    Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
+
+    End Sub
+
+    ''' <summary>
+    ''' Picking the .dat also fills in the transfer list when system.transfer.list sits in the same
+    ''' folder. A list elsewhere must be chosen by hand.
+    ''' </summary>
+    Private Sub bntChonFile_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonFile.Click
+        Dim dirName As String = ""
+
+        Dim OfD As New OpenFileDialog()
+        OfD.InitialDirectory = Application.StartupPath
+        OfD.Filter = "DAT Fie|*.dat"
+        OfD.Multiselect = False
+        OfD.RestoreDirectory = True
+        If OfD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtSystem.Text = OfD.FileName
+            Label1.Text = "Name: " & System.IO.Path.GetFileName(OfD.FileName) & " (" & GetFileSize(OfD.FileName) & ")"
+            dirName = System.IO.Path.GetDirectoryName(OfD.FileName)
+            If System.IO.File.Exists(dirName & "\system.transfer.list") Then
+                txtTransfer.Text = dirName & "\system.transfer.list"
+                Label2.Text = "Name: " & System.IO.Path.GetFileName(txtTransfer.Text) & " (" & GetFileSize(txtTransfer.Text) & ")"
+            End If
+        End If
+    End Sub
+
+    Private Sub bntChonList_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonList.Click
+        Dim OfD As New OpenFileDialog()
+        OfD.InitialDirectory = Application.StartupPath
+        OfD.Filter = "LIST Fie|*.list"
+        OfD.Multiselect = False
+        OfD.RestoreDirectory = True
+        If OfD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtTransfer.Text = OfD.FileName
+            Label2.Text = "Name: " & System.IO.Path.GetFileName(OfD.FileName) & " (" & GetFileSize(OfD.FileName) & ") Ngày tạo: " & GetFileDate(OfD.FileName)
+
+        End If
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim fd As New FolderBrowserDialog()
+        fd.ShowNewFolderButton = False
+        If fd.ShowDialog() = DialogResult.OK Then
+            txtSys.Text = fd.SelectedPath
+        End If
+    End Sub
+
+    Private Sub AboutToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem1.Click
+        About.Show()
+    End Sub
+
+    Private Sub bntIMG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntIMG.Click
+        TabControl2.Visible = False
+        TabControl1.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' The designer places TabControl2 at x=651, outside the 654-wide window set in Form1_Load.
+    ''' Moving it onto TabControl1's spot is what makes it visible.
+    ''' </summary>
+    Private Sub bntBOOT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntBOOT.Click
+        TabControl1.Visible = False
+        TabControl2.Visible = True
+        TabControl2.Location = New Point(176, 27)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim OfD As New OpenFileDialog()
+        OfD.InitialDirectory = Application.StartupPath
+        OfD.Filter = "IMG Fie|*.img"
+        OfD.Multiselect = False
+        OfD.RestoreDirectory = True
+        If OfD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtIMG.Text = OfD.FileName
+            Label9.Text = "Name: " & System.IO.Path.GetFileName(OfD.FileName) & " (" & GetFileSize(OfD.FileName) & ")"
+
+        End If
+    End Sub
+
+    Private Sub Start4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start4.Click
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\rimg2sdat.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\rimg2sdat.exe" & Chr(34), "Erro")
+        ElseIf Not System.IO.File.Exists(txtIMG.Text) Then
+            txtIMG.Text = "Not File"
+        Else
+            ' Ends any earlier rimg2sdat run before a new one starts.
+            KillApp("rimg2sdat")
+            BackgroundWorker4.RunWorkerAsync()
+        End If
+    End Sub
+
+    Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
+        Dim oProcess As New Process
+        oProcess.StartInfo.FileName = Application.StartupPath & "\tool\rimg2sdat.exe"
+        ' Only the image path is passed, so the output names come from rimg2sdat.
+        oProcess.StartInfo.Arguments = Chr(34) & txtIMG.Text & Chr(34)
+        If cbShowDos.Checked = False Then
+            oProcess.StartInfo.CreateNoWindow = True
+            oProcess.StartInfo.UseShellExecute = False
+        End If
+        oProcess.Start()
+        oProcess.WaitForExit()
+        oProcess.Close()
+    End Sub
+
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        ' This path is relative to the current directory, while the tool is started from the
+        ' application folder.
+        If Not System.IO.File.Exists("tool\bootimg.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
+        Else
+            KillApp("bootimg")
+            Dim oProcess As New Process
+            oProcess.StartInfo.FileName = Application.StartupPath & "\tool\bootimg.exe"
+            oProcess.StartInfo.Arguments = " --unpack-bootimg"
+            If cbShowDos.Checked = False Then
+                oProcess.StartInfo.CreateNoWindow = True
+                oProcess.StartInfo.UseShellExecute = False
+            End If
+            oProcess.Start()
+            oProcess.WaitForExit()
+            oProcess.Close()
+        End If
+       
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If Not System.IO.File.Exists("tool\bootimg.exe") Then
+            MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
+        Else
+            KillApp("bootimg")
+            ' The repack runs only when boot-old.img is present in the current directory.
+            If Not System.IO.File.Exists("boot-old.img") Then
+            Else
+                ' RunWorkerAsync returns at once, so the steps below do not wait for the repack.
+                BackgroundWorker5.RunWorkerAsync()
+            End If
+
+            Dim delfile As String = "boot-old.img"
+            If System.IO.File.Exists(delfile) Then
+                System.IO.File.Delete(delfile)
+                Thread.Sleep(3000)
+                ' RenameFile throws if boot-new.img is missing or if boot.img already exists.
+                My.Computer.FileSystem.RenameFile("boot-new.img", "boot.img")
+            End If
+
+        End If
+       
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Shrinks the window from the designer's 1261 width to show only the left panel and one
+        ' tab area.
+        Me.Size = New Size(654, 376)
+    End Sub
+
+    Private Sub BackgroundWorker5_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker5.DoWork
+        Dim oProcess As New Process
+        oProcess.StartInfo.FileName = Application.StartupPath & "\tool\bootimg.exe"
+        oProcess.StartInfo.Arguments = " --repack-bootimg"
+        If cbShowDos.Checked = False Then
+            oProcess.StartInfo.CreateNoWindow = True
+            oProcess.StartInfo.UseShellExecute = False
+        End If
+        oProcess.Start()
+        oProcess.WaitForExit()
+        oProcess.Close()
+    End Sub
+End Class
