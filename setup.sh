@@ -1,8 +1,9 @@
 #!/usr/bin/env bash
 # Installs from Debian's packages what the program and its tests need: Mono to run the net48
-# build, Xvfb for its window, and Tahoma (from fonts-wine), the font Form1 names.
+# build, Xvfb for its window, Tahoma (from fonts-wine), the font Form1 names, and the tools the
+# stand-ins in stubs/ hand on to.
 set -e
-pkgs="mono-complete xvfb xauth fonts-wine"
+pkgs="mono-complete xvfb xauth fonts-wine e2fsprogs"
 if ! dpkg -s $pkgs >/dev/null 2>&1; then
     apt-get update
     DEBIAN_FRONTEND=noninteractive apt-get install -y $pkgs

@@ -4,5 +4,8 @@
 set -e
 root=$(cd "$(dirname "$0")" && pwd)
 dotnet build "$root/src/MTKExtractor.vbproj" -o "$root/out"
+for stub in "$root"/stubs/*/; do
+    dotnet build "$stub" -o "$root/out/tool"
+done
 cd "$root/out"
 MONO_IOMAP=all exec mono MTKExtractor.exe
