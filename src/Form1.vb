@@ -342,9 +342,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        ' This path is relative to the current directory, while the tool is started from the
-        ' application folder.
-        If Not System.IO.File.Exists("tool\bootimg.exe") Then
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\bootimg.exe") Then
             MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
         Else
             KillApp("bootimg")
@@ -363,7 +361,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        If Not System.IO.File.Exists("tool\bootimg.exe") Then
+        If Not System.IO.File.Exists(Application.StartupPath & "\tool\bootimg.exe") Then
             MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
         Else
             KillApp("bootimg")
