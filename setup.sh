@@ -3,7 +3,7 @@
 # build, Xvfb for its window, Tahoma (from fonts-wine), the font Form1 names, and the tools the
 # stand-ins in stubs/ hand on to.
 set -e
-pkgs="mono-complete xvfb xauth fonts-wine e2fsprogs"
+pkgs="mono-complete xvfb xauth fonts-wine e2fsprogs abootimg"
 if ! dpkg -s $pkgs >/dev/null 2>&1; then
     apt-get update
     DEBIAN_FRONTEND=noninteractive apt-get install -y $pkgs

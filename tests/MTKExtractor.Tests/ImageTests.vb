@@ -36,7 +36,7 @@ Public Class ImageTests
         End While
     End Sub
 
-    Private Shared Function Run(ByVal program As String, ByVal arguments As String) As String
+    Friend Shared Function Run(ByVal program As String, ByVal arguments As String) As String
         Dim tool As New Process
         tool.StartInfo = New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         tool.Start()
