@@ -12,7 +12,7 @@ Module Sdat2img
 
     Sub Main(ByVal args() As String)
         Dim lines() As String = File.ReadAllLines(args(0))
-        Dim commands As New List(Of KeyValuePair(Of String, Long()))
+        Dim newRanges As New List(Of Long())
         Dim lastBlock As Long = 0
         For i As Integer = If(CInt(lines(0)) >= 2, 4, 2) To lines.Length - 1
             Dim fields() As String = lines(i).Split(" "c)
@@ -21,14 +21,12 @@ Module Sdat2img
             For r As Integer = 2 To ranges.Length - 1 Step 2
                 lastBlock = Math.Max(lastBlock, ranges(r))
             Next
-            commands.Add(New KeyValuePair(Of String, Long())(fields(0), ranges))
+            If fields(0) = "new" Then newRanges.Add(ranges)
         Next
 
         Using dat As New BinaryReader(File.OpenRead(args(1))), img As FileStream = File.Create(args(2))
             img.SetLength(lastBlock * BlockSize)
-            For Each command As KeyValuePair(Of String, Long()) In commands
-                If command.Key <> "new" Then Continue For
-                Dim ranges() As Long = command.Value
+            For Each ranges() As Long In newRanges
                 For r As Integer = 1 To ranges.Length - 1 Step 2
                     For block As Long = ranges(r) To ranges(r + 1) - 1
                         Dim data() As Byte = dat.ReadBytes(BlockSize)
