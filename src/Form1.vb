@@ -39,8 +39,10 @@ Public Class Form1
         ElseIf Not System.IO.File.Exists(txtTransfer.Text) Then
             txtTransfer.Text = "Not file"
         Else
-            ' Ends any earlier copy of the tool that is still running before a new run starts.
+            ' Ends any earlier copy of the tool that is still running, and waits for its worker to
+            ' finish, before a new run starts.
             KillApp("sdat2img")
+            WaitForWorker(BackgroundWorker1)
             BackgroundWorker1.RunWorkerAsync()
         End If
     End Sub
@@ -123,6 +125,16 @@ Public Class Form1
 
     End Sub
     ''' <summary>
+    ''' Returns once the worker's run and its RunWorkerCompleted have ended. The window keeps
+    ''' handling its messages meanwhile.
+    ''' </summary>
+    Sub WaitForWorker(ByVal worker As BackgroundWorker)
+        Do While worker.IsBusy
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+    ''' <summary>
     ''' Argument order is transfer list, then .dat, then output name. The relative "system.img"
     ''' lands in the current working directory.
     ''' </summary>
@@ -160,6 +172,7 @@ Public Class Form1
             txtImgFile.Text = "Not file"
         Else
             KillApp("Imgextractor")
+            WaitForWorker(BackgroundWorker2)
             BackgroundWorker2.RunWorkerAsync()
         End If
     End Sub
@@ -201,6 +214,7 @@ Public Class Form1
             txtSys.Text = "Not Folder"
         Else
             KillApp("make_ext4fs")
+            WaitForWorker(BackgroundWorker3)
             BackgroundWorker3.RunWorkerAsync()
         End If
     End Sub
@@ -321,8 +335,9 @@ Public Class Form1
         ElseIf Not System.IO.File.Exists(txtIMG.Text) Then
             txtIMG.Text = "Not File"
         Else
-            ' Ends any earlier rimg2sdat run before a new one starts.
+            ' Ends any earlier rimg2sdat run, and waits for its worker, before a new one starts.
             KillApp("rimg2sdat")
+            WaitForWorker(BackgroundWorker4)
             BackgroundWorker4.RunWorkerAsync()
         End If
     End Sub
@@ -354,7 +369,10 @@ Public Class Form1
                 oProcess.StartInfo.UseShellExecute = False
             End If
             oProcess.Start()
-            oProcess.WaitForExit()
+            ' Waits in short steps so that the window keeps handling its messages.
+            Do Until oProcess.WaitForExit(100)
+                Application.DoEvents()
+            Loop
             oProcess.Close()
         End If
        
@@ -368,8 +386,11 @@ Public Class Form1
             ' The repack runs only when boot-old.img is present in the current directory.
             If Not System.IO.File.Exists("boot-old.img") Then
             Else
-                ' RunWorkerAsync returns at once, so the steps below do not wait for the repack.
+                ' RunWorkerAsync returns at once, and the steps below need the repack's output, so
+                ' any earlier repack and then this one are waited for.
+                WaitForWorker(BackgroundWorker5)
                 BackgroundWorker5.RunWorkerAsync()
+                WaitForWorker(BackgroundWorker5)
             End If
 
             Dim delfile As String = "boot-old.img"

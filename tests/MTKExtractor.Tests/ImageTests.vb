@@ -71,6 +71,8 @@ Public Class ImageTests
 
         form.txtSystem.Text = Path.Combine(inputs, "system.new.dat")
         form.txtTransfer.Text = Path.Combine(inputs, "system.transfer.list")
+        form.bntStart.PerformClick()
+        ' A second click while that run is still going starts the tool again once it has ended.
         Press(form.TabPage1, form.bntStart, form.BackgroundWorker1)
 
         Assert.Equal(expected, File.ReadAllBytes("system.img"))
