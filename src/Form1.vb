@@ -43,7 +43,7 @@ Public Class Form1
             ' finish, before a new run starts.
             KillApp("sdat2img")
             WaitForWorker(BackgroundWorker1)
-            BackgroundWorker1.RunWorkerAsync()
+            BackgroundWorker1.RunWorkerAsync(New Object() {txtTransfer.Text, txtSystem.Text, cbShowDos.Checked})
         End If
     End Sub
     ''' <summary>
@@ -136,15 +136,16 @@ Public Class Form1
     End Sub
     ''' <summary>
     ''' Argument order is transfer list, then .dat, then output name. The relative "system.img"
-    ''' lands in the current working directory.
+    ''' lands in the current working directory. e.Argument holds the two paths and the CMD box
+    ''' state, read on the UI thread.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\sdat2img.exe"
-        oProcess.StartInfo.Arguments = Chr(34) & txtTransfer.Text & Chr(34) & " " & Chr(34) & txtSystem.Text & Chr(34) & " " & Chr(34) & "system.img" & Chr(34)
+        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34) & " " & Chr(34) & e.Argument(1) & Chr(34) & " " & Chr(34) & "system.img" & Chr(34)
         ' CreateNoWindow only has an effect when UseShellExecute is False, so both are set
         ' together. The CMD box is checked by default, so the console shows unless it is cleared.
-        If cbShowDos.Checked = False Then
+        If e.Argument(2) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
         End If
@@ -173,19 +174,19 @@ Public Class Form1
         Else
             KillApp("Imgextractor")
             WaitForWorker(BackgroundWorker2)
-            BackgroundWorker2.RunWorkerAsync()
+            BackgroundWorker2.RunWorkerAsync(New Object() {txtImgFile.Text, cbShowDos.Checked})
         End If
     End Sub
 
     ''' <summary>
     ''' Extracts into a folder named "system". That folder is what the Make System.img tab is meant
-    ''' to be pointed at.
+    ''' to be pointed at. e.Argument holds the image path and the CMD box state.
     ''' </summary>
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\Imgextractor.exe"
-        oProcess.StartInfo.Arguments = Chr(34) & txtImgFile.Text & Chr(34) & " system -i"
-        If cbShowDos.Checked = False Then
+        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34) & " system -i"
+        If e.Argument(1) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
         End If
@@ -215,13 +216,14 @@ Public Class Form1
         Else
             KillApp("make_ext4fs")
             WaitForWorker(BackgroundWorker3)
-            BackgroundWorker3.RunWorkerAsync()
+            BackgroundWorker3.RunWorkerAsync(New Object() {txtSys.Text, cbShowDos.Checked})
         End If
     End Sub
 
     ''' <summary>
     ''' size_input.txt must exist and hold only a number. It is written when an image is picked or
-    ''' extracted, so one of those steps has to come first.
+    ''' extracted, so one of those steps has to come first. e.Argument holds the folder and the CMD
+    ''' box state.
     ''' </summary>
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
         Dim epath As String = Application.StartupPath & "\size_input.txt"
@@ -239,8 +241,8 @@ Public Class Form1
         ' -S takes file_contexts from the application folder, not the tool folder. The output
         ' "new_system.img" is relative to the working directory.
         Processnetwork.StartInfo.Arguments = " -T 0 -S " & Chr(34) & Application.StartupPath & "\file_contexts" & Chr(34) & " -l " & imgSize & " -a system" & " " & Chr(34) & "new_system.img" & Chr(34) & _
-            " " & Chr(34) & txtSys.Text & Chr(34)
-        If cbShowDos.Checked = False Then
+            " " & Chr(34) & e.Argument(0) & Chr(34)
+        If e.Argument(1) = False Then
             Processnetwork.StartInfo.CreateNoWindow = True
             Processnetwork.StartInfo.UseShellExecute = False
         End If
@@ -338,16 +340,16 @@ Public Class Form1
             ' Ends any earlier rimg2sdat run, and waits for its worker, before a new one starts.
             KillApp("rimg2sdat")
             WaitForWorker(BackgroundWorker4)
-            BackgroundWorker4.RunWorkerAsync()
+            BackgroundWorker4.RunWorkerAsync(New Object() {txtIMG.Text, cbShowDos.Checked})
         End If
     End Sub
 
     Private Sub BackgroundWorker4_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker4.DoWork
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\rimg2sdat.exe"
-        ' Only the image path is passed, so the output names come from rimg2sdat.
-        oProcess.StartInfo.Arguments = Chr(34) & txtIMG.Text & Chr(34)
-        If cbShowDos.Checked = False Then
+        ' Only the image path, e.Argument(0), is passed, so the output names come from rimg2sdat.
+        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34)
+        If e.Argument(1) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
         End If
@@ -389,7 +391,7 @@ Public Class Form1
                 ' RunWorkerAsync returns at once, and the steps below need the repack's output, so
                 ' any earlier repack and then this one are waited for.
                 WaitForWorker(BackgroundWorker5)
-                BackgroundWorker5.RunWorkerAsync()
+                BackgroundWorker5.RunWorkerAsync(cbShowDos.Checked)
                 WaitForWorker(BackgroundWorker5)
             End If
 
@@ -415,7 +417,8 @@ Public Class Form1
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\bootimg.exe"
         oProcess.StartInfo.Arguments = " --repack-bootimg"
-        If cbShowDos.Checked = False Then
+        ' e.Argument is the CMD box state.
+        If e.Argument = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
         End If
