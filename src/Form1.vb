@@ -252,7 +252,7 @@ Public Class Form1
     End Sub
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
-
+        If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, "Erro")
     End Sub
 
     ''' <summary>

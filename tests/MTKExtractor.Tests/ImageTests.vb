@@ -109,6 +109,26 @@ Public Class ImageTests
     End Sub
 
     <Fact>
+    Public Sub MakeSystemImgWithoutSizeInputShowsTheError()
+        File.Delete(Path.Combine(Application.StartupPath, "size_input.txt"))
+        Dim shown As Boolean = False
+        ' The message box runs its own message loop, where the timer closes it.
+        Using watch As New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+            AddHandler watch.Tick, Sub()
+                                       Dim box As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Text = "Erro")
+                                       If box Is Nothing Then Return
+                                       shown = True
+                                       box.Close()
+                                   End Sub
+            form.txtSys.Text = MakeTree()
+            Press(form.TabPage3, form.Start3, form.BackgroundWorker3)
+        End Using
+
+        Assert.True(shown)
+        Assert.False(File.Exists("new_system.img"))
+    End Sub
+
+    <Fact>
     Public Sub MakeSystemNewDatWithCmdClearedGivesBackTheSameImage()
         Dim image As String = Path.Combine(inputs, "base.img")
         Dim bytes(5 * 4096 - 1) As Byte
