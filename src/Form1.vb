@@ -228,27 +228,27 @@ Public Class Form1
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
         Dim epath As String = Application.StartupPath & "\size_input.txt"
         Dim FILEs As System.IO.StreamReader
-        Dim encryptors As String
+        Dim sizeText As String
         FILEs = New System.IO.StreamReader(epath)
-        encryptors = FILEs.ReadToEnd
+        sizeText = FILEs.ReadToEnd
         ' The file holds the byte count written by StreamWriter.Write, for example "1610612736".
         ' That count is passed to -l as the image length.
-        Dim imgSize As Double = CDbl(encryptors)
+        Dim imgSize As Double = CDbl(sizeText)
         FILEs.Close()
 
-        Dim Processnetwork As New Process
-        Processnetwork.StartInfo.FileName = Application.StartupPath & "\tool\make_ext4fs.exe"
+        Dim oProcess As New Process
+        oProcess.StartInfo.FileName = Application.StartupPath & "\tool\make_ext4fs.exe"
         ' -S takes file_contexts from the application folder, not the tool folder. The output
         ' "new_system.img" is relative to the working directory.
-        Processnetwork.StartInfo.Arguments = " -T 0 -S " & Chr(34) & Application.StartupPath & "\file_contexts" & Chr(34) & " -l " & imgSize & " -a system" & " " & Chr(34) & "new_system.img" & Chr(34) & _
+        oProcess.StartInfo.Arguments = " -T 0 -S " & Chr(34) & Application.StartupPath & "\file_contexts" & Chr(34) & " -l " & imgSize & " -a system" & " " & Chr(34) & "new_system.img" & Chr(34) & _
             " " & Chr(34) & e.Argument(0) & Chr(34)
         If e.Argument(1) = False Then
-            Processnetwork.StartInfo.CreateNoWindow = True
-            Processnetwork.StartInfo.UseShellExecute = False
+            oProcess.StartInfo.CreateNoWindow = True
+            oProcess.StartInfo.UseShellExecute = False
         End If
-        Processnetwork.Start()
-        Processnetwork.WaitForExit()
-        Processnetwork.Close()
+        oProcess.Start()
+        oProcess.WaitForExit()
+        oProcess.Close()
     End Sub
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
