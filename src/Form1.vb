@@ -1,8 +1,5 @@
-Imports System.Runtime.InteropServices
 Imports System.Threading
 Imports System.ComponentModel
-Imports System.Runtime
-Imports System.IO
 Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -88,7 +85,6 @@ Public Class Form1
         Dim nSize As ULong = My.Computer.FileSystem.GetFileInfo(TheFile).Length
         Dim dSize As Double
         Dim sReturn As String
-        Dim sNote As String = ""
         Try
             ' The bounds are powers of 1024 and join without gaps, so every ULong falls into one
             ' band.
