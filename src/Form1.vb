@@ -382,8 +382,7 @@ Public Class Form1
         Else
             KillApp("bootimg")
             ' The repack runs only when boot-old.img is present in the current directory.
-            If Not System.IO.File.Exists("boot-old.img") Then
-            Else
+            If System.IO.File.Exists("boot-old.img") Then
                 ' RunWorkerAsync returns at once, and the steps below need the repack's output, so
                 ' any earlier repack and then this one are waited for.
                 WaitForWorker(BackgroundWorker5)
