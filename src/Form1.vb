@@ -255,7 +255,7 @@ Public Class Form1
     ''' Picking the .dat also fills in the transfer list when system.transfer.list sits in the same
     ''' folder. A list elsewhere must be chosen by hand.
     ''' </summary>
-    Private Sub bntChonFile_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonFile.Click
+    Private Sub bntChonFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonFile.Click
         Dim dirName As String = ""
 
         Dim OfD As New OpenFileDialog()
@@ -274,7 +274,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub bntChonList_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonList.Click
+    Private Sub bntChonList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntChonList.Click
         Dim OfD As New OpenFileDialog()
         OfD.InitialDirectory = Application.StartupPath
         OfD.Filter = "LIST Fie|*.list"
