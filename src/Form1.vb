@@ -28,7 +28,7 @@ Public Class Form1
     ''' </summary>
     Private Sub bntStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bntStart.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\sdat2img.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\sdat2img.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\sdat2img.exe" & ControlChars.Quote, "Erro")
         ElseIf Not System.IO.File.Exists(txtSystem.Text) Then
             ' The marker is not a real path, so the next click fails this same check until a file
             ' is picked.
@@ -138,7 +138,7 @@ Public Class Form1
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\sdat2img.exe"
-        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34) & " " & Chr(34) & e.Argument(1) & Chr(34) & " " & Chr(34) & "system.img" & Chr(34)
+        oProcess.StartInfo.Arguments = ControlChars.Quote & e.Argument(0) & ControlChars.Quote & " " & ControlChars.Quote & e.Argument(1) & ControlChars.Quote & " " & ControlChars.Quote & "system.img" & ControlChars.Quote
         ' CreateNoWindow only has an effect when UseShellExecute is False, so both are set
         ' together. The CMD box is checked by default, so the console shows unless it is cleared.
         If e.Argument(2) = False Then
@@ -164,7 +164,7 @@ Public Class Form1
 
     Private Sub Start2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start2.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\Imgextractor.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\Imgextractor.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\Imgextractor.exe" & ControlChars.Quote, "Erro")
         ElseIf Not System.IO.File.Exists(txtImgFile.Text) Then
             txtImgFile.Text = "Not file"
         Else
@@ -181,7 +181,7 @@ Public Class Form1
     Private Sub BackgroundWorker2_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\Imgextractor.exe"
-        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34) & " system -i"
+        oProcess.StartInfo.Arguments = ControlChars.Quote & e.Argument(0) & ControlChars.Quote & " system -i"
         If e.Argument(1) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
@@ -206,7 +206,7 @@ Public Class Form1
 
     Private Sub Start3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start3.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\make_ext4fs.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\make_ext4fs.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\make_ext4fs.exe" & ControlChars.Quote, "Erro")
         ElseIf Not System.IO.Directory.Exists(txtSys.Text) Then
             txtSys.Text = "Not Folder"
         Else
@@ -236,8 +236,8 @@ Public Class Form1
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\make_ext4fs.exe"
         ' -S takes file_contexts from the application folder, not the tool folder. The output
         ' "new_system.img" is relative to the working directory.
-        oProcess.StartInfo.Arguments = " -T 0 -S " & Chr(34) & Application.StartupPath & "\file_contexts" & Chr(34) & " -l " & imgSize & " -a system" & " " & Chr(34) & "new_system.img" & Chr(34) & _
-            " " & Chr(34) & e.Argument(0) & Chr(34)
+        oProcess.StartInfo.Arguments = " -T 0 -S " & ControlChars.Quote & Application.StartupPath & "\file_contexts" & ControlChars.Quote & " -l " & imgSize & " -a system" & " " & ControlChars.Quote & "new_system.img" & ControlChars.Quote & _
+            " " & ControlChars.Quote & e.Argument(0) & ControlChars.Quote
         If e.Argument(1) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
@@ -329,7 +329,7 @@ Public Class Form1
 
     Private Sub Start4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start4.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\rimg2sdat.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\rimg2sdat.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\rimg2sdat.exe" & ControlChars.Quote, "Erro")
         ElseIf Not System.IO.File.Exists(txtIMG.Text) Then
             txtIMG.Text = "Not File"
         Else
@@ -344,7 +344,7 @@ Public Class Form1
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\rimg2sdat.exe"
         ' Only the image path, e.Argument(0), is passed, so the output names come from rimg2sdat.
-        oProcess.StartInfo.Arguments = Chr(34) & e.Argument(0) & Chr(34)
+        oProcess.StartInfo.Arguments = ControlChars.Quote & e.Argument(0) & ControlChars.Quote
         If e.Argument(1) = False Then
             oProcess.StartInfo.CreateNoWindow = True
             oProcess.StartInfo.UseShellExecute = False
@@ -356,7 +356,7 @@ Public Class Form1
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\bootimg.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\bootimg.exe" & ControlChars.Quote, "Erro")
         Else
             KillApp("bootimg")
             Dim oProcess As New Process
@@ -378,7 +378,7 @@ Public Class Form1
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If Not System.IO.File.Exists(Application.StartupPath & "\tool\bootimg.exe") Then
-            MessageBox.Show("Not found " & Chr(34) & "tool\bootimg.exe" & Chr(34), "Erro")
+            MessageBox.Show("Not found " & ControlChars.Quote & "tool\bootimg.exe" & ControlChars.Quote, "Erro")
         Else
             KillApp("bootimg")
             ' The repack runs only when boot-old.img is present in the current directory.
