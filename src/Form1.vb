@@ -12,12 +12,12 @@ Public Class Form1
             txtImgFile.Text = OfD.FileName
             Label3.Text = "Name: " & System.IO.Path.GetFileName(OfD.FileName) & " (" & GetFileSize(OfD.FileName) & ")"
             Dim intFileLength As ULong
-            Dim epath As String = Application.StartupPath & "\size_input.txt"
-            Dim FILEs As System.IO.StreamWriter
+            Dim sizePath As String = Application.StartupPath & "\size_input.txt"
+            Dim sizeFile As System.IO.StreamWriter
             intFileLength = My.Computer.FileSystem.GetFileInfo(txtImgFile.Text).Length
-            FILEs = New System.IO.StreamWriter(epath)
-            FILEs.Write(intFileLength)
-            FILEs.Close()
+            sizeFile = New System.IO.StreamWriter(sizePath)
+            sizeFile.Write(intFileLength)
+            sizeFile.Close()
 
         End If
     End Sub
@@ -196,12 +196,12 @@ Public Class Form1
     ''' </summary>
     Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         Dim intFileLength As ULong
-        Dim epath As String = Application.StartupPath & "\size_input.txt"
-        Dim FILEs As System.IO.StreamWriter
+        Dim sizePath As String = Application.StartupPath & "\size_input.txt"
+        Dim sizeFile As System.IO.StreamWriter
         intFileLength = My.Computer.FileSystem.GetFileInfo(txtImgFile.Text).Length
-        FILEs = New System.IO.StreamWriter(epath)
-        FILEs.Write(intFileLength)
-        FILEs.Close()
+        sizeFile = New System.IO.StreamWriter(sizePath)
+        sizeFile.Write(intFileLength)
+        sizeFile.Close()
     End Sub
 
     Private Sub Start3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start3.Click
@@ -222,15 +222,15 @@ Public Class Form1
     ''' box state.
     ''' </summary>
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        Dim epath As String = Application.StartupPath & "\size_input.txt"
-        Dim FILEs As System.IO.StreamReader
+        Dim sizePath As String = Application.StartupPath & "\size_input.txt"
+        Dim sizeFile As System.IO.StreamReader
         Dim sizeText As String
-        FILEs = New System.IO.StreamReader(epath)
-        sizeText = FILEs.ReadToEnd
+        sizeFile = New System.IO.StreamReader(sizePath)
+        sizeText = sizeFile.ReadToEnd
         ' The file holds the byte count written by StreamWriter.Write, for example "1610612736".
         ' That count is passed to -l as the image length.
         Dim imgSize As Double = CDbl(sizeText)
-        FILEs.Close()
+        sizeFile.Close()
 
         Dim oProcess As New Process
         oProcess.StartInfo.FileName = Application.StartupPath & "\tool\make_ext4fs.exe"
